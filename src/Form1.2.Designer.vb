@@ -1,0 +1,50 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ファイルToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 文字サイズToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStudy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuToDoMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents MenuSize6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSize8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSize9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSize10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSize12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSize14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSize16 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSize20 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSize18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuReverse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRandom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuNotHide As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuDownHide As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuUpHide As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuRedCard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRedYellow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuAllCard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuSize13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MenuExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuNewFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MenuUpCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuUpPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuUpCut As System.Windows.Forms.ToolStripMenuItem
+End Class

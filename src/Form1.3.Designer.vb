@@ -1,0 +1,52 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuUpLaunch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MenuDownCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuDownPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuDownCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuDownLaunch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCardNewFront As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCardNewLast As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFileLaunch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuCardDel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuCardMoveTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCardMoveUp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCardMoveDown As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCardMoveLast As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ヘルプHToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuVerInfo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MenuCardNewFront2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuAddLast As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuCardDel2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuCardMoveTop2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCardMoveUp2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCardMoveDown2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCardMoveLast2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFileDialog2 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog2 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents MenuSize11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFontDialog As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSoundPlay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuSoundPlayMode As System.Windows.Forms.ToolStripMenuItem
+End Class
