@@ -102,7 +102,7 @@ Partial Public Class Form1
         ' Cycles the mark. Unmarked becomes red by prepending "2", red becomes yellow by replacing
         ' the first character with "1", and yellow becomes unmarked by removing that character.
         ' WriteFile saves every change at once.
-        Select Case Left(strItem1(dspCount2), 1)
+        Select Case Microsoft.VisualBasic.Left(strItem1(dspCount2), 1)
           Case "1"
             strItem1(dspCount2) = Mid(strItem1(dspCount2), 2)
           Case "2"
@@ -478,7 +478,7 @@ Partial Public Class Form1
     ' red cards, and "4" keeps cards whose question or answer contains strSearch, ignoring case.
     For i = 0 To iMax
       iSet = iOrder(i)
-      chrSet = Left(strItem1(iSet), 1)
+      chrSet = Microsoft.VisualBasic.Left(strItem1(iSet), 1)
       If chrSet = "1" And chrColorMode = "1" Then
         bDspImportant = True
         iOrder(iDspMax) = iSet
@@ -539,7 +539,7 @@ Partial Public Class Form1
 
     For i = 0 To iDspMax
       dspCount2 = iOrder(i)
-      chrSet = Left(strItem1(dspCount2), 1)
+      chrSet = Microsoft.VisualBasic.Left(strItem1(dspCount2), 1)
       ' Mid(…, 3) skips the two-character prefix. Line breaks are removed so that each node shows
       ' on a single line.
       Dim strSet As String = strItem1(dspCount2).Replace(vbCrLf, vbNullChar)
@@ -676,7 +676,7 @@ Partial Public Class Form1
   Private Sub DispItem1(ByVal temp As Object)
     bUsePink = False
     bUseYellow = False
-    Dim str_iTem1 As String = Left(strItem1(CInt(temp)), 1)
+    Dim str_iTem1 As String = Microsoft.VisualBasic.Left(strItem1(CInt(temp)), 1)
     If str_iTem1 = "1" Or str_iTem1 = "2" Then
       Dim str_iTem2 As String = Mid(strItem1(CInt(temp)), 3)
       If str_iTem1 = "2" Then
@@ -707,7 +707,7 @@ Partial Public Class Form1
   Private Sub DispItem1b(ByVal temp As Object)
     bUsePink = False
     bUseYellow = False
-    Dim str_iTem1 As String = Left(strItem1(CInt(temp)), 1)
+    Dim str_iTem1 As String = Microsoft.VisualBasic.Left(strItem1(CInt(temp)), 1)
     If str_iTem1 = "1" Or str_iTem1 = "2" Then
       Dim str_iTem2 As String = Mid(strItem1(CInt(temp)), 3)
       If str_iTem1 = "2" Then
