@@ -134,7 +134,7 @@ Partial Public Class Form1
         MovePage(Keys.Right)
         MovePage(Keys.Left)
     End Sub
-    Private Sub MenuUpUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuUpUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuUpUndo.Click
         If TextBox1.CanUndo = True Then
             ' A second TextBox Undo would redo the change, so the buffer is cleared to keep this a
             ' one-step undo.
@@ -142,13 +142,13 @@ Partial Public Class Form1
             TextBox1.ClearUndo()
         End If
     End Sub
-    Private Sub MenuDownUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuDownUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuDownUndo.Click
         If TextBox2.CanUndo = True Then
             TextBox2.Undo()
             TextBox2.ClearUndo()
         End If
     End Sub
-    Private Sub ToolStripTextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripTextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripTextBox2.TextChanged
         Search()
     End Sub
     Private Sub Search()
@@ -211,7 +211,7 @@ Partial Public Class Form1
         SetBackColor()
         DspAllCard()
     End Sub
-    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
         cDispMode = "3"
         MenuUpHide.Checked = False
         MenuDownHide.Checked = False
@@ -219,42 +219,42 @@ Partial Public Class Form1
         SetBackColor()
         DispAllNormal()
     End Sub
-    Private Sub ToolStripButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
         ForStudy()
 
     End Sub
-    Private Sub ToolStripTextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ToolStripTextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ToolStripTextBox2.KeyDown
         If e.KeyCode = Keys.Enter Then
             Search()
         End If
     End Sub
-    Private Sub ToolStripTextBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripTextBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripTextBox2.Click
         ToolStripTextBox2.SelectAll()
     End Sub
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         strSearch = TextBox1.SelectedText
         ToolStripTextBox2.Text = strSearch
     End Sub
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         strSearch = TextBox2.SelectedText
         ToolStripTextBox2.Text = strSearch
     End Sub
-    Private Sub ToolStripTextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub ToolStripTextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ToolStripTextBox2.KeyPress
         'Enterキーの入力に対するサウンドプレイ抑止
         If e.KeyChar = ChrW(Keys.Enter) OrElse e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True '文字として処理しない
         End If
     End Sub
-    Private Sub MenuUpAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuUpAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuUpAll.Click
         TextBox1.SelectAll()
     End Sub
-    Private Sub MenuDownAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuDownAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuDownAll.Click
         TextBox2.SelectAll()
     End Sub
-    Private Sub ToolStripButton15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton15.Click
         Search()
     End Sub
-    Private Sub ToolStripButton19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton19.Click
         ' Needs a selected node. iOrder maps a tree node index (display position) to the card
         ' index used in strItem1 and strItem2.
         dspCount2 = iOrder(TreeView1.SelectedNode.Index)
@@ -268,7 +268,7 @@ Partial Public Class Form1
         SetBackColor2()
         WriteFile()
     End Sub
-    Private Sub ToolStripButton18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton18.Click
         dspCount2 = iOrder(TreeView1.SelectedNode.Index)
         bUsePink = False
         bUseYellow = True
@@ -278,7 +278,7 @@ Partial Public Class Form1
         SetBackColor2()
         WriteFile()
     End Sub
-    Private Sub ToolStripButton17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton17.Click
         dspCount2 = iOrder(TreeView1.SelectedNode.Index)
         bUsePink = False
         bUseYellow = False
@@ -288,7 +288,7 @@ Partial Public Class Form1
         SetBackColor2()
         WriteFile()
     End Sub
-    Private Sub ToolStripButton16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton16.Click
         NextCard()
     End Sub
     Private Sub NextCard()
@@ -326,7 +326,7 @@ Partial Public Class Form1
             SoundPlay(TextBox2.Text)
         End If
     End Sub
-    Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
         ' Same reveal-first rule as NextCard, but stepping backward; going back from 0 wraps to
         ' iDspMax.
         If TextBox1.BackColor <> Color.Black And TextBox2.BackColor <> Color.Black Then
