@@ -5,9 +5,9 @@ Partial Public Class Form1
     Const MaxCard_Trial = 10
     Public Const MaxCard = 1000
     ''' <summary>
-    ''' Starts at the full limit. Any lower limit has to be assigned after construction.
+    ''' Starts at the trial limit. Only ReadIni's licence key check raises it to MaxCard.
     ''' </summary>
-    Public intMaxCard As Integer = MaxCard
+    Public intMaxCard As Integer = MaxCard_Trial
     Public strLicenseKey As String = ""
     Dim FileName, FileName2, FilePath As String
     Dim strAppPath As String
@@ -56,7 +56,7 @@ Partial Public Class Form1
     ''' </summary>
     Dim strFileName(10) As String
     Dim bFileLaunch As Boolean = False
-    Public bLicensed As Boolean = True
+    Public bLicensed As Boolean = False
     Private strFontName As String
     Private strSearch As String
 
