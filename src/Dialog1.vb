@@ -27,7 +27,7 @@ Public Class Dialog1
     End Sub
 
     Private Sub Dialog1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Label1.Text = Application.OpenForms("Form1").Text & vbCrLf & "Version " & My.Application.Info.Version.ToString
+        Label1.Text = Application.OpenForms("Form1").Text & vbCrLf & "Version " & GetType(Dialog1).Assembly.GetName().Version.ToString
     End Sub
 
 End Class
