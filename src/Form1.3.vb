@@ -42,7 +42,7 @@ Partial Public Class Form1
                 ' Each card becomes one line: the stored front (flag, tab, text), a tab, then the
                 ' back. Line breaks become "<br>" so a card never spans two lines.
                 strDataTemp = strItem1(i) & vbTab & strItem2(i)
-                strDataTemp = strDataTemp.Replace(vbCrLf, "<br>")
+                strDataTemp = strDataTemp.Replace(vbCrLf, "<br>").Replace(vbLf, "<br>")
 
                 sw.WriteLine(strDataTemp)
             Next

@@ -56,8 +56,8 @@ Public Class CardTests
         Using a As New App(Card(1, "q1", "a1"), Card(0, "q2", "a2"))
             a.Start()
             a.F.TextBox1.Text = "new" & vbTab & "q"
-            a.F.TextBox2.Text = "l1" & vbCrLf & "l2" & vbTab & "x"
-            Assert.Equal({Card(1, "new q", "l1<br>l2 x"), Card(0, "q2", "a2")}, a.Saved())
+            a.F.TextBox2.Text = "l1" & vbCrLf & "l2" & vbTab & "x" & vbLf & "l3"
+            Assert.Equal({Card(1, "new q", "l1<br>l2 x<br>l3"), Card(0, "q2", "a2")}, a.Saved())
             Assert.Equal("new q", a.F.TreeView1.Nodes(0).Text)
         End Using
     End Sub
