@@ -228,27 +228,40 @@ Partial Public Class Form1
       ReadFile = New StreamReader(FileName, System.Text.Encoding.Default)
     End If
 
-    Do Until ReadFile.EndOfStream
-      strData = ReadFile.ReadLine()
-      If strData.Length <> 0 Then
-        ' Lets a single line of the file hold a multi-line question or answer.
-        strWork = strData.Replace("<br>", vbCrLf)
-        strWork = strWork.Replace("<BR>", vbCrLf)
-        ' Lines past intMaxCard are still counted but not stored. bCntOver then stops the cards
-        ' from being set up.
-        If iMax < intMaxCard Then
-          ' Searches for the tab from the third character. The question is the text before that
-          ' tab and the answer the text after it. Example: "Q1" & vbTab & "A" gives "Q1" and "A".
-          iTemp = InStr(3, strWork, vbTab, CompareMethod.Binary)
-          strItem1(iMax) = strWork.Substring(0, iTemp - 1)
-          strItem2(iMax) = strWork.Substring(iTemp)
-        Else
-          bCntOver = True
+    Using ReadFile
+      Do Until ReadFile.EndOfStream
+        strData = ReadFile.ReadLine()
+        If strData.Length <> 0 Then
+          ' Lets a single line of the file hold a multi-line question or answer.
+          strWork = strData.Replace("<br>", vbCrLf)
+          strWork = strWork.Replace("<BR>", vbCrLf)
+          ' Lines past intMaxCard are still counted but not stored. bCntOver then stops the cards
+          ' from being set up.
+          If iMax < intMaxCard Then
+            ' Searches for the tab from the third character. The question is the text before that
+            ' tab and the answer the text after it. Example: "Q1" & vbTab & "A" gives "Q1" and "A".
+            iTemp = InStr(3, strWork, vbTab, CompareMethod.Binary)
+            ' A line with no such tab is all question, and its answer is empty.
+            If iTemp = 0 Then
+              strWork = strWork & vbTab
+              iTemp = strWork.Length
+            End If
+            strItem1(iMax) = strWork.Substring(0, iTemp - 1)
+            strItem2(iMax) = strWork.Substring(iTemp)
+          Else
+            bCntOver = True
+          End If
+          iMax = iMax + 1
         End If
-        iMax = iMax + 1
-      End If
-    Loop
-    ReadFile.Close()
+      Loop
+    End Using
+
+    ' An empty file, such as a new one not yet typed into, gets a new file's single red card.
+    If iMax = 0 Then
+      strItem1(0) = "2"
+      strItem2(0) = ""
+      iMax = 1
+    End If
 
     If bCntOver = False Then
       dspCount = 0

@@ -35,19 +35,20 @@ Partial Public Class Form1
         Dim i As Integer
         Dim strDataTemp As String
         Try
-            ' Rewrites the whole file as UTF-16 on every call; write errors are ignored.
-            Dim sw As New StreamWriter(FileName, False, Encoding.Unicode)
-            ' Items 0 through iMax are written, so iMax is the last index, not the count.
-            For i = 0 To iMax
-                ' Each card becomes one line: the stored front (flag, tab, text), a tab, then the
-                ' back. Line breaks become "<br>" so a card never spans two lines.
-                strDataTemp = strItem1(i) & vbTab & strItem2(i)
-                strDataTemp = strDataTemp.Replace(vbCrLf, "<br>").Replace(vbLf, "<br>")
+            ' Rewrites the whole file as UTF-16 on every call; a write error is shown to the user.
+            Using sw As New StreamWriter(FileName, False, Encoding.Unicode)
+                ' Items 0 through iMax are written, so iMax is the last index, not the count.
+                For i = 0 To iMax
+                    ' Each card becomes one line: the stored front (flag, tab, text), a tab, then the
+                    ' back. Line breaks become "<br>" so a card never spans two lines.
+                    strDataTemp = strItem1(i) & vbTab & strItem2(i)
+                    strDataTemp = strDataTemp.Replace(vbCrLf, "<br>").Replace(vbLf, "<br>")
 
-                sw.WriteLine(strDataTemp)
-            Next
-            sw.Close()
+                    sw.WriteLine(strDataTemp)
+                Next
+            End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

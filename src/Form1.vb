@@ -95,8 +95,8 @@ Partial Public Class Form1
     ''' </summary>
     Public Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, _
         ByVal lpstrReturnString As String, _
-        ByVal uReturnLength As Long, _
-        ByVal hwndCallback As Long) As Long
+        ByVal uReturnLength As Integer, _
+        ByVal hwndCallback As IntPtr) As Integer
 
     ''' <summary>
     ''' InitializeComponent must run before any control is used, because Form1_Load works with the

@@ -3,7 +3,7 @@
    it plays nothing.  Build: gcc -shared -fPIC -o libwinmm.so winmm.c */
 #include <stdio.h>
 
-long mciSendStringA(const char *cmd, char *ret, long len, long hwnd)
+unsigned int mciSendStringA(const char *cmd, char *ret, unsigned int len, void *hwnd)
 {
     fprintf(stderr, "%s\n", cmd);
     fflush(stderr);

@@ -59,6 +59,10 @@ Public Class CardTests
             a.F.TextBox2.Text = "l1" & vbCrLf & "l2" & vbTab & "x" & vbLf & "l3"
             Assert.Equal({Card(1, "new q", "l1<br>l2 x<br>l3"), Card(0, "q2", "a2")}, a.Saved())
             Assert.Equal("new q", a.F.TreeView1.Nodes(0).Text)
+            Using other As New FileStream(a.Cards, FileMode.Open, FileAccess.Read, FileShare.Read)
+                a.Run(Sub() a.F.TextBox2.Text = "unsaved", DialogResult.OK)
+            End Using
+            Assert.Contains(a.Cards, a.Said.Single())
         End Using
     End Sub
 

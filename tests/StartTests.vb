@@ -62,9 +62,9 @@ Public Class StartTests
                 a.Run(AddressOf a.F.MenuOpen.PerformClick, a.Cards)
                 Assert.Equal({"犬", "猫"}, a.Nodes())
             Next
-            Write(a.Cards, Text.Encoding.Unicode, {Card(0, "鳥", "bird")})
+            Write(a.Cards, Text.Encoding.Unicode, {Card(0, "鳥", "bird"), "0" & vbTab & "魚"})
             a.Run(AddressOf a.F.ToolStripButton6.PerformClick, a.Cards)
-            Assert.Equal({"鳥"}, a.Nodes())
+            Assert.Equal({"鳥", "魚"}, a.Nodes())
         End Using
     End Sub
 
@@ -76,6 +76,8 @@ Public Class StartTests
             a.Run(AddressOf a.F.MenuNewFile.PerformClick, made)
             Assert.True(File.Exists(made))
             Assert.Equal({""}, a.Nodes())
+            a.Run(AddressOf a.F.MenuOpen.PerformClick, made)
+            Assert.Equal(a.F.clrRed, a.F.TreeView1.Nodes.Cast(Of TreeNode).Single().BackColor)
             a.F.TextBox1.Text = "cat"
             Assert.Equal({Card(2, "cat", "")}, File.ReadAllLines(made))
         End Using
