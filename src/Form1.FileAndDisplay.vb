@@ -308,17 +308,17 @@ Partial Public Class Form1
             i = CInt(Mid(str_iTem1, "size=".Length + 1))
             ChSizeChkOff()
             Select Case i
-              Case CInt("6") : MenuSize6.Checked = True
-              Case CInt("8") : MenuSize8.Checked = True
-              Case CInt("9") : MenuSize9.Checked = True
-              Case CInt("10") : MenuSize10.Checked = True
-              Case CInt("11") : MenuSize11.Checked = True
-              Case CInt("12") : MenuSize12.Checked = True
-              Case CInt("13") : MenuSize13.Checked = True
-              Case CInt("14") : MenuSize14.Checked = True
-              Case CInt("16") : MenuSize16.Checked = True
-              Case CInt("18") : MenuSize18.Checked = True
-              Case CInt("20") : MenuSize20.Checked = True
+              Case 6 : MenuSize6.Checked = True
+              Case 8 : MenuSize8.Checked = True
+              Case 9 : MenuSize9.Checked = True
+              Case 10 : MenuSize10.Checked = True
+              Case 11 : MenuSize11.Checked = True
+              Case 12 : MenuSize12.Checked = True
+              Case 13 : MenuSize13.Checked = True
+              Case 14 : MenuSize14.Checked = True
+              Case 16 : MenuSize16.Checked = True
+              Case 18 : MenuSize18.Checked = True
+              Case 20 : MenuSize20.Checked = True
             End Select
 
             Dim fnt As New Font(strFontName, i, FontStyle.Regular)
@@ -348,7 +348,7 @@ Partial Public Class Form1
             End Select
           End If
           If str_iTem1.IndexOf("DispMode=") = 0 Then
-            cDispMode = CChar(Mid(str_iTem1, MaxCard_Trial))
+            cDispMode = CChar(Mid(str_iTem1, "DispMode=".Length + 1))
             Select Case cDispMode
               Case "1"
                 MenuDownHide.Checked = True
@@ -381,7 +381,7 @@ Partial Public Class Form1
             TextBox1.Size = New System.Drawing.Size(i, j)
           End If
           If str_iTem1.IndexOf("vertical=") = 0 Then
-            i = CInt(Val(Mid(str_iTem1, MaxCard_Trial)))
+            i = CInt(Val(Mid(str_iTem1, "vertical=".Length + 1)))
             j = TreeView1.Size.Height
             TreeView1.Size = New System.Drawing.Size(i, j)
           End If
