@@ -163,7 +163,7 @@ Partial Public Class Form1
     Dim ReadFile As StreamReader
     Dim strData, strWork As String
     Dim iTemp As Integer
-    Dim s1, s2, s3 As String
+    Dim s1, s2, s3 As Integer
 
     ReadIni()
 
@@ -478,7 +478,6 @@ Partial Public Class Form1
             iOrder(i) = iSet
           End If
         Next
-        i = i
 
     End Select
 
@@ -686,66 +685,66 @@ Partial Public Class Form1
   ''' Sets bUsePink and bUseYellow from the card's mark before SetBackColor reads them. The text
   ''' goes to the upper box when bUpQuestion is True and to the lower box otherwise.
   ''' </summary>
-  Private Sub DispItem1(ByVal temp As Object)
+  Private Sub DispItem1(ByVal iCard As Integer)
     bUsePink = False
     bUseYellow = False
-    Dim str_iTem1 As String = Microsoft.VisualBasic.Left(strItem1(CInt(temp)), 1)
-    If str_iTem1 = "1" Or str_iTem1 = "2" Then
-      Dim str_iTem2 As String = Mid(strItem1(CInt(temp)), 3)
-      If str_iTem1 = "2" Then
+    Dim strMark As String = Microsoft.VisualBasic.Left(strItem1(iCard), 1)
+    If strMark = "1" Or strMark = "2" Then
+      Dim strQuestion As String = Mid(strItem1(iCard), 3)
+      If strMark = "2" Then
         bUsePink = True
         If bUpQuestion = True Then
-          TextBox1.Text = str_iTem2
+          TextBox1.Text = strQuestion
         Else
-          TextBox2.Text = str_iTem2
+          TextBox2.Text = strQuestion
         End If
       Else
         bUseYellow = True
         If bUpQuestion = True Then
-          TextBox1.Text = str_iTem2
+          TextBox1.Text = strQuestion
         Else
-          TextBox2.Text = str_iTem2
+          TextBox2.Text = strQuestion
         End If
       End If
     Else
       If bUpQuestion = True Then
-        TextBox1.Text = Mid(strItem1(CInt(temp)), 3)
+        TextBox1.Text = Mid(strItem1(iCard), 3)
       Else
-        TextBox2.Text = Mid(strItem1(CInt(temp)), 3)
+        TextBox2.Text = Mid(strItem1(iCard), 3)
       End If
     End If
     TreeView1.Focus()
   End Sub
 
-  Private Sub DispItem1b(ByVal temp As Object)
+  Private Sub DispItem1b(ByVal iCard As Integer)
     bUsePink = False
     bUseYellow = False
-    Dim str_iTem1 As String = Microsoft.VisualBasic.Left(strItem1(CInt(temp)), 1)
-    If str_iTem1 = "1" Or str_iTem1 = "2" Then
-      Dim str_iTem2 As String = Mid(strItem1(CInt(temp)), 3)
-      If str_iTem1 = "2" Then
+    Dim strMark As String = Microsoft.VisualBasic.Left(strItem1(iCard), 1)
+    If strMark = "1" Or strMark = "2" Then
+      Dim strQuestion As String = Mid(strItem1(iCard), 3)
+      If strMark = "2" Then
         bUsePink = True
         SetBackColor()
         If bUpQuestion = True Then
-          TextBox1.Text = str_iTem2
+          TextBox1.Text = strQuestion
         Else
-          TextBox2.Text = str_iTem2
+          TextBox2.Text = strQuestion
         End If
       Else
         bUseYellow = True
         SetBackColor()
         If bUpQuestion = True Then
-          TextBox1.Text = str_iTem2
+          TextBox1.Text = strQuestion
         Else
-          TextBox2.Text = str_iTem2
+          TextBox2.Text = strQuestion
         End If
       End If
     Else
       SetBackColor()
       If bUpQuestion = True Then
-        TextBox1.Text = Mid(strItem1(CInt(temp)), 3)
+        TextBox1.Text = Mid(strItem1(iCard), 3)
       Else
-        TextBox2.Text = Mid(strItem1(CInt(temp)), 3)
+        TextBox2.Text = Mid(strItem1(iCard), 3)
       End If
     End If
     TreeView1.Focus()
