@@ -132,15 +132,12 @@ Partial Public Class Form1
     'キーが押されたイベント（カード切り替えイベント：TreeView1クラス）
     Private Sub TreeView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TreeView1.KeyDown
         Dim strTmp As String
-        Dim x, x2 As String
 
         '質問表示
         bUpQuestion = True
 
         ' Any sound still playing stops on every key press.
-        x = "close all"
-        x2 = ""
-        mciSendString(x, x2, 0, 0)
+        mciSendString("close all", "", 0, 0)
 
         Select Case e.KeyCode
 
@@ -321,8 +318,6 @@ Partial Public Class Form1
 
     Private Sub SoundPlay(ByVal strTemp As String)
         Dim ii As Integer
-        Dim ip As Process
-        Dim x, x2 As String
 
         ' Sounds play only when chrSoundPlayMode is "1".
         If chrSoundPlayMode = "1" Then
@@ -355,20 +350,13 @@ Partial Public Class Form1
 
         If File.Exists(strTemp) Or StrComp("http", Mid(strTemp, 1, 4)) = 0 Then
 
-            ip = New Process()
-
             Try
-                x = "close all"
-                x2 = ""
-
                 ' Closing every MCI device first stops any sound still playing, so only one sound
                 ' plays at a time.
-                mciSendString(x, x2, 0, 0)
+                mciSendString("close all", "", 0, 0)
 
                 ' The path is quoted so MCI accepts names that contain spaces.
-                x = "play " & Chr(34) & strTemp & Chr(34)
-                x2 = ""
-                mciSendString(x, x2, 0, 0)
+                mciSendString("play " & Chr(34) & strTemp & Chr(34), "", 0, 0)
                 bFileLaunch = True
 
             Catch ex As Exception
@@ -687,7 +675,6 @@ Partial Public Class Form1
     Private Sub DeleteCard()
 
         Dim i As Integer
-        Dim x, x2 As String
 
         Dim intCursor As Integer
 
@@ -747,9 +734,7 @@ Partial Public Class Form1
         End If
 
         ' Stops any playing sound, whichever branch ran.
-        x = "close all"
-        x2 = ""
-        mciSendString(x, x2, 0, 0)
+        mciSendString("close all", "", 0, 0)
 
     End Sub
 
@@ -762,7 +747,6 @@ Partial Public Class Form1
     End Sub
     Private Sub InsertCardFront()
         Dim i As Integer
-        Dim x, x2 As String
         Dim intCursor As Integer
 
         ' iMax = intMaxCard - 1 means every slot is in use.
@@ -813,9 +797,7 @@ Partial Public Class Form1
             End If
         End If
 
-        x = "close all"
-        x2 = ""
-        mciSendString(x, x2, 0, 0)
+        mciSendString("close all", "", 0, 0)
 
     End Sub
 
@@ -827,8 +809,6 @@ Partial Public Class Form1
         AddCardLast()
     End Sub
     Private Sub AddCardLast()
-        Dim x As String, x2 As String
-
         'データが一杯か？
         If iMax = intMaxCard - 1 Then
             DspOverMsg()
@@ -870,9 +850,7 @@ Partial Public Class Form1
             End If
         End If
 
-        x = "close all"
-        x2 = ""
-        mciSendString(x, x2, 0, 0)
+        mciSendString("close all", "", 0, 0)
 
     End Sub
 
@@ -885,7 +863,7 @@ Partial Public Class Form1
     Private Sub CardMoveTop()
         Dim strItem1Tmp As String
         Dim strItem2Tmp As String
-        Dim i As Integer, x As String, x2 As String
+        Dim i As Integer
 
         If cDispOrderMode = "1" And bDspImportant = False Then
             If dspCount = 0 Then
@@ -923,9 +901,7 @@ Partial Public Class Form1
             End If
         End If
 
-        x = "close all"
-        x2 = ""
-        mciSendString(x, x2, 0, 0)
+        mciSendString("close all", "", 0, 0)
 
     End Sub
     Private Sub MenuCardMoveUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCardMoveUp.Click
@@ -936,7 +912,7 @@ Partial Public Class Form1
     End Sub
     Private Sub CardMoveUp()
         Dim strTmp As String
-        Dim i As Integer, x As String, x2 As String
+        Dim i As Integer
 
         If cDispOrderMode = "1" And bDspImportant = False Then
             If dspCount = 0 Then
@@ -969,9 +945,7 @@ Partial Public Class Form1
             End If
         End If
 
-        x = "close all"
-        x2 = ""
-        mciSendString(x, x2, 0, 0)
+        mciSendString("close all", "", 0, 0)
 
     End Sub
     Private Sub MenuCardMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCardMoveDown.Click
@@ -982,7 +956,7 @@ Partial Public Class Form1
     End Sub
     Private Sub CardMoveDown()
         Dim strTmp As String
-        Dim i As Integer, x As String, x2 As String
+        Dim i As Integer
 
         If cDispOrderMode = "1" And bDspImportant = False Then
             If dspCount = iMax Then
@@ -1015,9 +989,7 @@ Partial Public Class Form1
             End If
         End If
 
-        x = "close all"
-        x2 = ""
-        mciSendString(x, x2, 0, 0)
+        mciSendString("close all", "", 0, 0)
 
     End Sub
     Private Sub MenuCardMoveLast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCardMoveLast.Click
@@ -1029,7 +1001,7 @@ Partial Public Class Form1
     Private Sub CardMoveLast()
         Dim strItem1Tmp As String
         Dim strItem2Tmp As String
-        Dim i As Integer, x As String, x2 As String
+        Dim i As Integer
 
         If cDispOrderMode = "1" And bDspImportant = False Then
             If dspCount = iMax Then
@@ -1064,9 +1036,7 @@ Partial Public Class Form1
             End If
         End If
 
-        x = "close all"
-        x2 = ""
-        mciSendString(x, x2, 0, 0)
+        mciSendString("close all", "", 0, 0)
 
     End Sub
 

@@ -130,10 +130,7 @@ Partial Public Class Form1
 
         ' Sends "close all" to MCI, which closes every device this process has open, including any
         ' sound still playing. The empty buffer with length 0 means no reply text is requested.
-        Dim strCmd, strRtnStr As String
-        strCmd = "close all"
-        strRtnStr = ""
-        mciSendString(strCmd, strRtnStr, 0, 0)
+        mciSendString("close all", "", 0, 0)
     End Sub
     '************************************ファイルを開く処理************************************
     Private Sub MenuOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuOpen.Click
