@@ -1,9 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports System.Drawing.Color
-Imports Microsoft.Win32
-Imports System.Security.Permissions
-Imports System.Security
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -1041,8 +1037,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuVerInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVerInfo.Click
-        Dim i As New Dialog1
-        i.ShowDialog()
+        Dim dlg As New Dialog1
+        dlg.ShowDialog()
     End Sub
 
 End Class

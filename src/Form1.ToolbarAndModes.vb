@@ -81,7 +81,7 @@ Partial Public Class Form1
     #End Region
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
         'エンターでセレクトが外れる代替処理
-        MenuOpen_Click(AcceptButton, AcceptButton)
+        MenuOpen_Click(sender, e)
     End Sub
     Private Sub MenuSoundPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSoundPlay.Click
         #Region "サウンド再生処理"
@@ -98,7 +98,7 @@ Partial Public Class Form1
         'コールサウンドプレイ
         If chrSoundPlayMode = "1" Then
             ' MenuSoundPlay_Click checks the mode again, so calling it directly is fine.
-            MenuSoundPlay_Click(AcceptButton, AcceptButton)
+            MenuSoundPlay_Click(sender, e)
         Else
             MessageBox.Show("「ファイル」-「サウンド再生モード」でサウンド再生モードをONにしてください。")
         End If

@@ -91,7 +91,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Uses the ANSI entry point, so the command text is marshalled as ANSI. The MCI error code it
-    ''' returns is not checked by any caller shown here.
+    ''' returns is not checked by any caller.
     ''' </summary>
     Public Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, _
         ByVal lpstrReturnString As String, _
